@@ -14,6 +14,7 @@ Public Class WebService
     Public Function HelloWorld() As String
         Return "Hello World"
     End Function
+    <WebMethod()>
     Public Function GetVersion() As String
         Return ConfigurationManager.ConnectionStrings("version").ConnectionString
     End Function
